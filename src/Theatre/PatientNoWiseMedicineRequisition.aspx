@@ -1,5 +1,5 @@
 <%@ Page Language="vb" AutoEventWireup="false" Inherits="Theatre_PatientNoWiseMedicineRequisition"
-    CodeFile="~/Theatre/PatientNoWiseMedicineRequisition.aspx.vb" %>
+    CodeBehind="~/Theatre/PatientNoWiseMedicineRequisition.aspx.vb" %>
 
 <!DOCTYPE html PUBLIC "-//W3C//DTD XHTML 1.0 Transitional//EN" "http://www.w3.org/TR/xhtml1/DTD/xhtml1-transitional.dtd">
 <html xmlns="http://www.w3.org/1999/xhtml">
@@ -17,7 +17,25 @@
     <link type="text/css" href="../css/basic.css" rel="stylesheet" media="screen" />
     <link type="text/css" rel="Stylesheet" href="../CSS/bluestyle.css" /> 
     <link href="../CSS/StyleForms.css" type="text/css" rel="stylesheet" />
-     
+    <script type="text/javascript">
+        function GetDetails(row) {
+            $('#hidDrslno').val($(row).find('input:hidden').val());
+            $('#btnGetDetails').click();
+        }
+        function SetRequestDataTable() {
+            $('#RequistionsDiv table').dataTable({ paging: false });
+        }
+        function SetDetailsDataTable() {
+            $('#RequestDetailsDiv table').dataTable({ paging: false });
+        }
+        // Bound on the document, as the UpdatePanel renders the box again after each postback.
+        $(document).on('keydown', '#txtPtno', function (e) {
+            if (e.which == 13) {
+                e.preventDefault();
+                $('#btnrefresh').click();
+            }
+        });
+    </script>
 </head>
 <body>
     <form id="form1" runat="server">
@@ -32,7 +50,7 @@
 
                 </ProgressTemplate>
             </asp:UpdateProgress>
-        <asp:UpdatePanel runat="server" ID="UpdParameter" style="width:100%;box-sizing: border-box;">
+        <asp:UpdatePanel runat="server" ID="UpdParameter">
             <ContentTemplate>
                 <div class="divOuter">
                     <table style="width: 100%">
