@@ -26,7 +26,7 @@ Public Class PageTests
     End Function
 
     Private Shared Function Cells(ByVal page As String, ByVal pattern As String) As String()
-        Return Regex.Matches(page, pattern).Select(Function(m) m.Groups(1).Value & If(m.Groups.Count > 2, " " & m.Groups(2).Value, "")).ToArray()
+        Return Regex.Matches(page, pattern).Select(Function(m) String.Join(" ", m.Groups.Values.Skip(1))).ToArray()
     End Function
 
     Private Shared Function Outlets(ByVal page As String) As String()
@@ -73,6 +73,8 @@ Public Class PageTests
         Dim newest = Regex.Match(page, "id=""RptRequistions_\w+_hiddrgslno_0"" type=""hidden"" value=""(\d+)""").Groups(1).Value
         page = PostBack(page, "btnGetDetails", New Dictionary(Of String, String) From {{"txtPtno", "0000001234"}, {"chkTheatOutlet", "on"}, {"hidDrslno", newest}})
         Assert.Equal({"Ondansetron 4mg 4", "Normal Saline 500ml 2", "Ceftriaxone 1g 1"}, Medicines(page))
+        ' After a postback the page sets the client tables up again.
+        Assert.Matches("<script type=""text/javascript"">//<!\[CDATA\[\s*SetRequestDataTable\(\);SetDetailsDataTable\(\);", page)
         page = PostBack(page, "btnGetDetails", New Dictionary(Of String, String) From {{"txtPtno", "0000001234"}, {"chkTheatOutlet", "on"}, {"hidDrslno", "999"}})
         Assert.Empty(Medicines(page))
     End Sub
