@@ -1,10 +1,11 @@
 ' Through the page as the host serves it (./start), posting the form as the browser does.
 Public Class PageTests
     Private Const PageUrl As String = "http://127.0.0.1:8480/Theatre/PatientNoWiseMedicineRequisition.aspx"
+    Private Const SignInPath As String = "/Login.aspx?ReturnUrl=%2fTheatre%2fPatientNoWiseMedicineRequisition.aspx"
     Private ReadOnly _client As New HttpClient(New HttpClientHandler With {.CookieContainer = New CookieContainer})
 
     Private Function SignIn() As String
-        Dim response = _client.PostAsync("http://127.0.0.1:8480/Login.aspx?ReturnUrl=%2fTheatre%2fPatientNoWiseMedicineRequisition.aspx",
+        Dim response = _client.PostAsync(New Uri(New Uri(PageUrl), SignInPath),
                                          New FormUrlEncodedContent(New Dictionary(Of String, String) From {{"user", "tester"}})).Result
         Return response.Content.ReadAsStringAsync().Result
     End Function
@@ -25,6 +26,11 @@ Public Class PageTests
         Return PostBack(SignIn(), "btnrefresh", fields)
     End Function
 
+    ' A click on the requisition drSlno of patient 0000001234's theatre list.
+    Private Function ShowDetails(ByVal page As String, ByVal drSlno As String) As String
+        Return PostBack(page, "btnGetDetails", New Dictionary(Of String, String) From {{"txtPtno", "0000001234"}, {"chkTheatOutlet", "on"}, {"hidDrslno", drSlno}})
+    End Function
+
     Private Shared Function Cells(ByVal page As String, ByVal pattern As String) As String()
         Return Regex.Matches(page, pattern).Select(Function(m) String.Join(" ", m.Groups.Values.Skip(1))).ToArray()
     End Function
@@ -42,7 +48,7 @@ Public Class PageTests
         Dim anonymous As New HttpClient(New HttpClientHandler With {.AllowAutoRedirect = False})
         Dim response = anonymous.GetAsync(PageUrl).Result
         Assert.Equal(HttpStatusCode.Found, response.StatusCode)
-        Assert.Equal("/Login.aspx?ReturnUrl=%2fTheatre%2fPatientNoWiseMedicineRequisition.aspx", response.Headers.Location.OriginalString)
+        Assert.Equal(SignInPath, response.Headers.Location.OriginalString)
         Assert.Contains("id=""txtPtno""", SignIn())
     End Sub
 
@@ -71,11 +77,11 @@ Public Class PageTests
     Public Sub Requisition_ListsItsMedicines_UnknownListsNone()
         Dim page = List("1234", True, False)
         Dim newest = Regex.Match(page, "id=""RptRequistions_\w+_hiddrgslno_0"" type=""hidden"" value=""(\d+)""").Groups(1).Value
-        page = PostBack(page, "btnGetDetails", New Dictionary(Of String, String) From {{"txtPtno", "0000001234"}, {"chkTheatOutlet", "on"}, {"hidDrslno", newest}})
+        page = ShowDetails(page, newest)
         Assert.Equal({"Ondansetron 4mg 4", "Normal Saline 500ml 2", "Ceftriaxone 1g 1"}, Medicines(page))
         ' After a postback the page sets the client tables up again.
         Assert.Matches("<script type=""text/javascript"">//<!\[CDATA\[\s*SetRequestDataTable\(\);SetDetailsDataTable\(\);", page)
-        page = PostBack(page, "btnGetDetails", New Dictionary(Of String, String) From {{"txtPtno", "0000001234"}, {"chkTheatOutlet", "on"}, {"hidDrslno", "999"}})
+        page = ShowDetails(page, "999")
         Assert.Empty(Medicines(page))
     End Sub
 End Class
